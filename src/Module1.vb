@@ -3,10 +3,10 @@ Imports System
 Module Module1
 
     Sub Main()
-        CreateShotOnDesktop2()
+        CreateShortcutOnDesktop()
     End Sub
 
-    Sub CreateShotOnDesktop2()
+    Sub CreateShortcutOnDesktop()
         ' Late-bound COM object, so this only compiles with Option Strict Off.
         Dim objshell
         objshell = CreateObject("WScript.Shell")
