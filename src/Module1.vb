@@ -11,11 +11,11 @@ Module Module1
         Dim objshell
         objshell = CreateObject("WScript.Shell")
         Dim objshortcut
-        Dim fullpath1stLock As String
-        fullpath1stLock = objshell.SpecialFolders("Desktop")
+        Dim desktopPath As String
+        desktopPath = objshell.SpecialFolders("Desktop")
         ' If this .lnk already exists, CreateShortcut opens it and Save overwrites it, so a rerun
         ' updates the shortcut instead of duplicating it.
-        objshortcut = objshell.CreateShortcut(fullpath1stLock + "\侠义道2网页版登陆器.lnk")
+        objshortcut = objshell.CreateShortcut(desktopPath + "\侠义道2网页版登陆器.lnk")
         With objshortcut
             .Description = "X2 web！"
             .TargetPath = "C:\ProgramData\侠义道2激爽版\59c47529-a2a8-432a-b2b8-a0100f674a5b-108279629\jewel_xydii.exe "
